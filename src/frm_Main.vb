@@ -53,7 +53,7 @@ Public Class frm_Main
             ' downloads it again on demand.
             If IO.File.Exists(APPLICATION_XML_FILE_PATH & "\common_work_file.xml") Then
             Else
-                download_file("https://licensing.example/common_work_file.xml", APPLICATION_XML_FILE_PATH & "\common_work_file.xml", "", "")
+                download_file(LICENSING_SITE_URL & "/common_work_file.xml", APPLICATION_XML_FILE_PATH & "\common_work_file.xml", "", "")
             End If
             read_node_commands_xml()
 
@@ -507,15 +507,14 @@ Public Class frm_Main
                             button_index = 0
                         End If
                         If button_index = -1 Then
-                            button_index = 0
-                            ' Only names BRIGHTNESS and WATTS, in any case, reach the command
-                            ' lists. ERROR, BLANK and every other name end with button_index 0 and
-                            ' are skipped.
+                            ' Every name but ERROR, BLANK, BRIGHTNESS and WATTS, in any case,
+                            ' reaches the command lists. Those four end with button_index 0 and are
+                            ' skipped.
                             If array1(0).ToUpper = "BRIGHTNESS" Then
-                                button_index = -1
+                                button_index = 0
                             End If
                             If array1(0).ToUpper = "WATTS" Then
-                                button_index = -1
+                                button_index = 0
                             End If
 
                             If button_index = -1 Then
@@ -654,7 +653,7 @@ Public Class frm_Main
         End If
 
         If LICENSE_STATUS = -1 Then
-            download_file("https://licensing.example/common_work_file.xml", APPLICATION_XML_FILE_PATH & "\common_work_file.xml", "", "")
+            download_file(LICENSING_SITE_URL & "/common_work_file.xml", APPLICATION_XML_FILE_PATH & "\common_work_file.xml", "", "")
             read_node_commands_xml()
             response = MsgBox("Device commands have been updated.", MsgBoxStyle.Information, "Status")
         Else
@@ -736,7 +735,7 @@ Public Class frm_Main
             ' A UUID is fetched only when none was stored. It reaches the file on the next
             ' save_xml.
             If o_uuid.Text = "" Then
-                o_uuid.Text = get_page_value("https://licensing.example/get_uuid.php", "", "", 0, "GET")
+                o_uuid.Text = get_page_value(LICENSING_SITE_URL & "/get_uuid.php", "", "", 0, "GET")
             End If
 
         Catch ex As Exception
