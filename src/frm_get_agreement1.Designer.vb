@@ -34,6 +34,7 @@ Partial Class frm_get_agreement1
         Me.o_agreement.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.o_agreement.Size = New System.Drawing.Size(560, 220)
         Me.o_agreement.TabIndex = 0
+        Me.o_agreement.TabStop = False
         Me.o_agreement.Text = "E-mail Support Terms" & vbCrLf & vbCrLf & "Support by e-mail covers licensed copies of this program whose support plan has not expired. Include your License ID and the model of the device in your message. Answers are sent within two business days." & vbCrLf & vbCrLf & "Click I Agree to open a new e-mail to support."
         '
         'b_agree

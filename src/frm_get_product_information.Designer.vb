@@ -33,6 +33,7 @@ Partial Class frm_get_product_information
         Me.o_product_information.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.o_product_information.Size = New System.Drawing.Size(660, 400)
         Me.o_product_information.TabIndex = 0
+        Me.o_product_information.TabStop = False
         '
         'b_close
         '
