@@ -85,12 +85,16 @@ Public Class CloudTests
               End Sub)
     End Sub
 
-    Private Shared Sub run_program(ByVal folder As String, ByVal arguments As String)
+    Private Shared Function run_program(ByVal folder As String, ByVal arguments As String, Optional ByVal seconds As Integer = 60) As Boolean
         Dim program As New ProcessStartInfo("mono", "NorveNix.exe " & arguments) With {.WorkingDirectory = folder, .UseShellExecute = False}
         Using started As Process = Process.Start(program)
-            Assert.True(started.WaitForExit(60000), "the command line did not end")
+            If started.WaitForExit(seconds * 1000) Then
+                Return True
+            End If
+            started.Kill()
+            Return False
         End Using
-    End Sub
+    End Function
 
     <Fact>
     Public Sub Command_line_switches_the_plug_and_writes_or_deletes_its_status_file()
@@ -105,10 +109,13 @@ Public Class CloudTests
         Dim status_file As String = IO.Path.Combine(folder, "c_status_LivingRoom2.txt")
 
         For Each command As String In {"Off", "On"}
-            run_program(folder, "-m=HS103 ""-d=Living Room #2"" -c=" & command & " -v")
+            Assert.True(run_program(folder, "-m=HS103 ""-d=Living Room #2"" -c=" & command & " -v"), "the command line did not end")
             Assert.Equal(command, IO.File.ReadAllText(status_file))
         Next
-        run_program(folder, "-m=HS103 ""-d=Living Room #2"" -c=On")
+        Assert.True(run_program(folder, "-m=HS103 ""-d=Living Room #2"" -c=On"), "the command line did not end")
+        Assert.False(IO.File.Exists(status_file))
+        ' A partial set of arguments opens the window, which stays open and sends nothing.
+        Assert.False(run_program(folder, "-m=HS103 -c=Off -v", 8), "a partial command line ended")
         Assert.False(IO.File.Exists(status_file))
     End Sub
 End Class
