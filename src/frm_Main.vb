@@ -844,7 +844,7 @@ Public Class frm_Main
     End Sub
     ''' <summary>
     ''' Builds the line for scheduled use. Example: model EP10, device Lamp, command On and
-    ''' brightness 50 give "c:\tools\app.exe" -m=EP10" -d=Lamp" -c=On" -b=50" -v", with the path in
+    ''' brightness 50 give "c:\tools\app.exe" "-m=EP10" "-d=Lamp" "-c=On" "-b=50" "-v", with the path in
     ''' lower case. The line is rebuilt only when the command text matches an item; otherwise the
     ''' previous text stays.
     ''' </summary>
@@ -861,11 +861,11 @@ Public Class frm_Main
                         If o_brightness.Text <> "" Then
                             ' -b is added only when a brightness is chosen, and the brightness box
                             ' is enabled only for EP10.
-                            cl_on = " -b=" + o_brightness.Text + Chr(34)
+                            cl_on = " " & Chr(34) & "-b=" + o_brightness.Text + Chr(34)
                         Else
                             cl_on = ""
                         End If
-                        o_command_line.Text = start_of_file & " -m=" + o_mfg_model.Text + Chr(34) & " -d=" + o_device_name.Text + Chr(34) & " -c=" + o_command.Text + Chr(34) & cl_on & " -v" + Chr(34)
+                        o_command_line.Text = start_of_file & " " & Chr(34) & "-m=" + o_mfg_model.Text + Chr(34) & " " & Chr(34) & "-d=" + o_device_name.Text + Chr(34) & " " & Chr(34) & "-c=" + o_command.Text + Chr(34) & cl_on & " " & Chr(34) & "-v" + Chr(34)
                     End If
                 End If
             Next

@@ -112,6 +112,18 @@ Public Class CloudTests
             Assert.True(run_program(folder, "-m=HS103 ""-d=Living Room #2"" -c=" & command & " -v"), "the command line did not end")
             Assert.Equal(command, IO.File.ReadAllText(status_file))
         Next
+        ' The line that Copy Command Line builds, less the program's path, runs the same way.
+        Dim built As String = ""
+        on_ui(Sub()
+                  Dim main As NorveNix.frm_Main = licensed_start()
+                  control_of(main, "o_mfg_model").Text = "HS103"
+                  control_of(main, "o_device_name").Text = "Living Room #2"
+                  control_of(main, "o_command").Text = "Off"
+                  built = control_of(main, "o_command_line").Text
+                  main.Dispose()
+              End Sub)
+        Assert.True(run_program(folder, built.Substring(built.IndexOf(""" ") + 2)), "the built command line did not end")
+        Assert.Equal("Off", IO.File.ReadAllText(status_file))
         Assert.True(run_program(folder, "-m=HS103 ""-d=Living Room #2"" -c=On"), "the command line did not end")
         Assert.False(IO.File.Exists(status_file))
         ' A partial set of arguments opens the window, which stays open and sends nothing.

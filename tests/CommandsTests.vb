@@ -52,7 +52,7 @@ Public Class CommandsTests
 
                   control_of(main, "o_brightness").Text = "50"
                   control_of(main, "o_command").Text = "On"
-                  Dim expected As String = """" & Process.GetCurrentProcess().MainModule.FileName.ToLower() & """ -m=EP10"" -d=Porch Light"" -c=On"" -b=50"" -v"""
+                  Dim expected As String = """" & Process.GetCurrentProcess().MainModule.FileName.ToLower() & """ ""-m=EP10"" ""-d=Porch Light"" ""-c=On"" ""-b=50"" ""-v"""
                   Assert.Equal(expected, control_of(main, "o_command_line").Text)
                   Assert.Equal("Command line has been copied to the clipboard.", dialogs_of(Sub() control_of(main, "b_copy_command").PerformClick()))
                   Assert.Equal(expected, Clipboard.GetText())
