@@ -368,7 +368,7 @@ Public Class frm_Main
 
         If LICENSE_STATUS = -1 Then
             get_list()
-            If CLI_SW = 0 Then
+            If o_device_name.Items.Count > 0 Then
                 If CLI_SW = 0 Then
                     response = MsgBox("License found.", MsgBoxStyle.Information, "Status")
                 End If
@@ -397,6 +397,7 @@ Public Class frm_Main
             tplink_get_device_list(token, cfg_data, o_mfg_model.Text)
 
             o_device_name.Items.Clear()
+            device_list.Items.Clear()
 
             ' cfg_data has 100 slots, and the first empty slot ends the list.
             For i = 0 To cfg_data.Length - 1
@@ -409,8 +410,6 @@ Public Class frm_Main
                 ' A device is kept only when field 6 occurs inside the model text. IndexOf is a
                 ' substring test, so "HS10" would also match model "HS105".
                 If o_mfg_model.Text.IndexOf(data_array(6)) > -1 Then
-                    ' device_list is not cleared here, so repeated calls add the same entries
-                    ' again.
                     Dim index1 As Integer = o_device_name.Items.Add(data_array(1))
                     Dim index2 As Integer = device_list.Items.Add(cfg_data(i))
                 End If
@@ -485,6 +484,7 @@ Public Class frm_Main
             Next
 
             o_command.Items.Clear()
+            o_command_list.Items.Clear()
 
             get_operand_and_commands(o_mfg_make.Text, o_mfg_model.Text, "Error", value_operand, value_name, value_commands)
             ' value_name holds "~"-separated name|command line entries.
@@ -681,10 +681,13 @@ Public Class frm_Main
         End If
 
         If LICENSE_STATUS = -1 Then
-            save_xml()
-            MsgBox("Device information has been saved.", MsgBoxStyle.Information, "Status")
-            b_save_account_information.Enabled = False
-            b_save_account_information.BackColor = button_background_normal
+            If save_xml() Then
+                MsgBox("Device information has been saved.", MsgBoxStyle.Information, "Status")
+                b_save_account_information.Enabled = False
+                b_save_account_information.BackColor = button_background_normal
+            Else
+                response = MsgBox("Device information could not be saved.", MsgBoxStyle.Critical, "Status")
+            End If
         Else
             response = MsgBox("License key invalid.", MsgBoxStyle.Information, "Status")
         End If
@@ -745,9 +748,9 @@ Public Class frm_Main
 
     ''' <summary>
     ''' Rewrites the whole account file from the form and the globals. current_version always gets
-    ''' the running version.
+    ''' the running version. Returns False when the file could not be written.
     ''' </summary>
-    Public Sub save_xml()
+    Public Function save_xml() As Boolean
         Try
             Dim wFilename As String = account_xml_file
             Dim writer As New Xml.XmlTextWriter(APPLICATION_XML_FILE_PATH & "\" & wFilename, Nothing)
@@ -778,14 +781,15 @@ Public Class frm_Main
             writer.WriteEndDocument()
             'Close the XmlTextWriter.
             writer.Close()
+            Return True
 
         Catch ex As Exception
-            ' Failures are logged, not raised, so callers still report success.
             log("", "Unable to save the top level XML file.")
             Threading.Thread.Sleep(500)         'Sleep for 1/2 a second
+            Return False
         End Try
 
-    End Sub
+    End Function
     ''' <summary>
     ''' Any edit of the cloud credentials marks the account as unsaved by turning the button red.
     ''' </summary>
