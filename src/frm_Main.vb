@@ -18,7 +18,6 @@ Public Class frm_Main
     Private Sub frm_Main_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim response As MsgBoxResult
         Dim args_list(99) As String
-        Dim cfg_data(9) As String
 
         ' The form stays hidden until the mode is known, so command-line runs finish without
         ' showing a window. The designer also starts it minimized.
@@ -410,8 +409,8 @@ Public Class frm_Main
                 ' A device is kept only when field 6 occurs inside the model text. IndexOf is a
                 ' substring test, so "HS10" would also match model "HS105".
                 If o_mfg_model.Text.IndexOf(data_array(6)) > -1 Then
-                    Dim index1 As Integer = o_device_name.Items.Add(data_array(1))
-                    Dim index2 As Integer = device_list.Items.Add(cfg_data(i))
+                    o_device_name.Items.Add(data_array(1))
+                    device_list.Items.Add(cfg_data(i))
                 End If
             Next i
 
@@ -448,15 +447,13 @@ Public Class frm_Main
     ''' status buttons become usable only once a device is picked.
     ''' </summary>
     Private Sub o_device_list_SelectedValueChanged(sender As Object, e As EventArgs) Handles o_device_name.SelectedIndexChanged
-        Dim name_holder As Object
-
         o_brightness.Text = ""
 
         o_command.Text = ""
         o_command.Items.Clear()
         o_command_line.Text = ""
         o_device_status.Text = ""
-        name_holder = get_selected_token(o_device_name.Text)
+        get_selected_token(o_device_name.Text)
 
         get_device_commands()
         b_copy_command.Enabled = True
@@ -518,8 +515,8 @@ Public Class frm_Main
                             End If
 
                             If button_index = -1 Then
-                                Dim index1 As Integer = o_command.Items.Add(array1(0))          ' List the command name
-                                Dim index2 As Integer = o_command_list.Items.Add(array1(0) & "~" & array1(1))          ' List the command name and command line (paired)
+                                o_command.Items.Add(array1(0))          ' List the command name
+                                o_command_list.Items.Add(array1(0) & "~" & array1(1))          ' List the command name and command line (paired)
                             End If
                         End If
                     End If
@@ -554,16 +551,16 @@ Public Class frm_Main
             menu_help_check_for_updates.Text = "Set Check For Updates"
             menu_help_documentation.Text = "Documentation"
             'Add Child MenuItems to each parent MenuItem.
-            Dim ix As Integer = miFile.MenuItems.Add(menu_file_exit)
-            Dim ih As Integer = miHelp.MenuItems.Add(menu_help_about)
+            miFile.MenuItems.Add(menu_file_exit)
+            miHelp.MenuItems.Add(menu_help_about)
 
             miHelp.MenuItems.Add(menu_help_support)
-            Dim im As Integer = miHelp.MenuItems.Add(menu_help_update)
-            Dim io As Integer = miHelp.MenuItems.Add(menu_help_check_for_updates)
-            Dim ip As Integer = miHelp.MenuItems.Add(menu_help_documentation)
+            miHelp.MenuItems.Add(menu_help_update)
+            miHelp.MenuItems.Add(menu_help_check_for_updates)
+            miHelp.MenuItems.Add(menu_help_documentation)
             'Add the MenuItems to the MainMenu.
             main_menu.MenuItems.Add(miFile)
-            Dim ij As Integer = main_menu.MenuItems.Add(miHelp)
+            main_menu.MenuItems.Add(miHelp)
 
 
             AddHandler menu_file_exit.Click, AddressOf menu_file_exit_Click
@@ -585,7 +582,7 @@ Public Class frm_Main
     ''' </summary>
     Private Sub menu_file_exit_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Dim result As String = sender.Text.ToString()
+            Dim result As String = sender.Text
             If result = "Exit" Then
                 End
             End If
@@ -601,15 +598,14 @@ Public Class frm_Main
             Dim about_process As New Process()
             about_process.StartInfo.FileName = about_file
             about_process.StartInfo.WindowStyle = ProcessWindowStyle.Normal
-            Dim started As Boolean = about_process.Start()
+            about_process.Start()
         Catch ex As Exception
         End Try
     End Sub
     Private Sub menu_help_support_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Dim ret As DialogResult
             ' Display the Modal Dialog Box.
-            ret = frm_get_agreement1.ShowDialog()
+            frm_get_agreement1.ShowDialog()
         Catch ex As Exception
         End Try
     End Sub
@@ -621,7 +617,7 @@ Public Class frm_Main
     End Sub
     Private Sub menu_help_check_for_updates_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Dim myProcess As Process = Process.Start("https://www.vendor.example/update_settings.php")
+            Process.Start("https://www.vendor.example/update_settings.php")
         Catch ex As Exception
         End Try
     End Sub
@@ -861,7 +857,7 @@ Public Class frm_Main
             For i = 0 To o_command.Items.Count - 1
                 If o_command.Items(i) <> "" Then
                     If o_command.Items(i).ToString.ToUpper = o_command.Text.ToUpper Then
-                        start_of_file = Chr(34) & System.Diagnostics.Process.GetCurrentProcess().MainModule.FileName.ToLower & Chr(34)
+                        start_of_file = Chr(34) & Process.GetCurrentProcess().MainModule.FileName.ToLower & Chr(34)
                         If o_brightness.Text <> "" Then
                             ' -b is added only when a brightness is chosen, and the brightness box
                             ' is enabled only for EP10.
@@ -934,7 +930,7 @@ Public Class frm_Main
                 ' from adding duplicates.
                 If o_brightness.Items.Count = 0 Then
                     For level = 1 To 100
-                        Dim index As Integer = o_brightness.Items.Add(level)
+                        o_brightness.Items.Add(level)
                     Next level
                 End If
             Case "HS103", "HS100", "HS105"
