@@ -290,9 +290,9 @@ Public Class frm_Main
 
     Private Sub get_status_and_command()
 
-        Dim command_line As String, value_operand As String, value_name As String, value_commands As String
+        Dim command_line As String, value_operand As String, value_commands As String, value_statuses As String
         Dim status_code As Integer, status_message As Integer, temp_macaddress As Integer, device_off_time As Integer
-        Dim commands(10) As String, array1(9) As String
+        Dim statuses(10) As String, data_array(9) As String
 
         command_line = command_generator()
         ' The process ends after this branch whether or not status was captured.
@@ -302,15 +302,15 @@ Public Class frm_Main
 
             If STATUS_SW = -1 Then
                 o_device_status.Text = tplink_get_device_status(o_mfg_model.Text, o_kasa_id.Text, o_kasa_password.Text, o_device_identification.Text, o_uuid.Text, o_access_token.Text, status_code, device_off_time, temp_macaddress, status_message)
-                get_operand_and_commands(o_mfg_make.Text, o_mfg_model.Text, "Error", value_operand, value_name, value_commands)
-                ' value_commands holds "~"-separated name|status entries. The first entry whose
+                get_operand_and_commands(o_mfg_make.Text, o_mfg_model.Text, "Error", value_operand, value_commands, value_statuses)
+                ' value_statuses holds "~"-separated name|status entries. The first entry whose
                 ' status equals the device's reply exactly gives the name passed to
-                ' save_generic_file. An entry without "|" makes array1(1) throw.
-                commands = value_commands.Split("~")
-                For i = 0 To commands.Length - 1
-                    array1 = commands(i).Split("|")
-                    If array1(1) = o_device_status.Text Then
-                        save_generic_file(array1(0), STATUS_FILE_NAME, APPLICATION_XML_FILE_PATH, "")
+                ' save_generic_file. An entry without "|" makes data_array(1) throw.
+                statuses = value_statuses.Split("~")
+                For i = 0 To statuses.Length - 1
+                    data_array = statuses(i).Split("|")
+                    If data_array(1) = o_device_status.Text Then
+                        save_generic_file(data_array(0), STATUS_FILE_NAME, APPLICATION_XML_FILE_PATH, "")
 
                         Exit For
                     End If
@@ -330,15 +330,15 @@ Public Class frm_Main
     ''' are name, identification, MAC address and type. Fills the hidden fields and returns the
     ''' stored name, or Nothing when the name is empty or not found.
     ''' </summary>
-    Private Function get_selected_token(ByVal o_selected_token As String)
+    Private Function get_selected_device(ByVal selected_name As String)
         Dim data_array(9) As String
-        Dim token As String
+        Dim device_name As String
 
-        If o_selected_token <> "" Then
+        If selected_name <> "" Then
             For i = 0 To device_list.Items.Count - 1
                 data_array = device_list.Items(i).Split("~")
-                If data_array(1).ToUpper = o_selected_token.ToUpper Then
-                    token = data_array(1)
+                If data_array(1).ToUpper = selected_name.ToUpper Then
+                    device_name = data_array(1)
                     o_device_name_hold.Text = data_array(1)
                     o_device_identification.Text = data_array(2)
                     o_device_mac_address.Text = data_array(3)
@@ -347,7 +347,7 @@ Public Class frm_Main
                 End If
             Next
         End If
-        Return token
+        Return device_name
     End Function
 
     Private Sub b_get_device_list_Click(sender As Object, e As EventArgs) Handles b_get_device_list.Click
@@ -446,14 +446,14 @@ Public Class frm_Main
     ''' A new device invalidates the chosen command, brightness and last status. The command and
     ''' status buttons become usable only once a device is picked.
     ''' </summary>
-    Private Sub o_device_list_SelectedValueChanged(sender As Object, e As EventArgs) Handles o_device_name.SelectedIndexChanged
+    Private Sub o_device_name_SelectedIndexChanged(sender As Object, e As EventArgs) Handles o_device_name.SelectedIndexChanged
         o_brightness.Text = ""
 
         o_command.Text = ""
         o_command.Items.Clear()
         o_command_line.Text = ""
         o_device_status.Text = ""
-        get_selected_token(o_device_name.Text)
+        get_selected_device(o_device_name.Text)
 
         get_device_commands()
         b_copy_command.Enabled = True
@@ -463,60 +463,60 @@ Public Class frm_Main
     End Sub
     Private Sub get_device_commands()
 
-        Dim array1(9) As String, commands(9) As String
-        Dim value_operand As String, value_name As String, value_commands As String
-        Dim button_index As Integer
+        Dim data_array(9) As String, commands(9) As String
+        Dim value_operand As String, value_commands As String, value_statuses As String
+        Dim list_sw As Integer
 
         Try
             For i = 0 To device_list.Items.Count - 1
-                array1 = device_list.Items(i).Split("~")
+                data_array = device_list.Items(i).Split("~")
                 ' There is no Exit For, so if device_list holds a name more than once, the last
-                ' match sets the hidden fields. get_selected_token takes the first.
-                If array1(1) = o_device_name.Text Then
-                    o_device_name_hold.Text = array1(1)
-                    o_device_identification.Text = array1(2)
-                    o_device_mac_address.Text = array1(3)
-                    o_device_type.Text = array1(4)
+                ' match sets the hidden fields. get_selected_device takes the first.
+                If data_array(1) = o_device_name.Text Then
+                    o_device_name_hold.Text = data_array(1)
+                    o_device_identification.Text = data_array(2)
+                    o_device_mac_address.Text = data_array(3)
+                    o_device_type.Text = data_array(4)
                 End If
             Next
 
             o_command.Items.Clear()
             o_command_list.Items.Clear()
 
-            get_operand_and_commands(o_mfg_make.Text, o_mfg_model.Text, "Error", value_operand, value_name, value_commands)
-            ' value_name holds "~"-separated name|command line entries.
-            commands = value_name.Split("~")
+            get_operand_and_commands(o_mfg_make.Text, o_mfg_model.Text, "Error", value_operand, value_commands, value_statuses)
+            ' value_commands holds "~"-separated name|command line entries.
+            commands = value_commands.Split("~")
             For i = 0 To commands.Length - 1
-                array1 = commands(i).Split("|")
+                data_array = commands(i).Split("|")
                 ' An entry must split into exactly two parts, name|command line. Anything else is
                 ' ignored.
-                If array1.Length <> 2 Then
+                If data_array.Length <> 2 Then
                 Else
-                    If array1(0) <> "" Then
-                        button_index = -1
-                        If array1(0).ToUpper = "ERROR" Then
-                            button_index = 0
+                    If data_array(0) <> "" Then
+                        list_sw = -1
+                        If data_array(0).ToUpper = "ERROR" Then
+                            list_sw = 0
                         End If
-                        If array1(0).ToUpper = "BLANK" Then
-                            button_index = 0
+                        If data_array(0).ToUpper = "BLANK" Then
+                            list_sw = 0
                         End If
-                        If array1(0).ToUpper = "Error" Then
-                            button_index = 0
+                        If data_array(0).ToUpper = "Error" Then
+                            list_sw = 0
                         End If
-                        If button_index = -1 Then
+                        If list_sw = -1 Then
                             ' Every name but ERROR, BLANK, BRIGHTNESS and WATTS, in any case,
-                            ' reaches the command lists. Those four end with button_index 0 and are
+                            ' reaches the command lists. Those four end with list_sw 0 and are
                             ' skipped.
-                            If array1(0).ToUpper = "BRIGHTNESS" Then
-                                button_index = 0
+                            If data_array(0).ToUpper = "BRIGHTNESS" Then
+                                list_sw = 0
                             End If
-                            If array1(0).ToUpper = "WATTS" Then
-                                button_index = 0
+                            If data_array(0).ToUpper = "WATTS" Then
+                                list_sw = 0
                             End If
 
-                            If button_index = -1 Then
-                                o_command.Items.Add(array1(0))          ' List the command name
-                                o_command_list.Items.Add(array1(0) & "~" & array1(1))          ' List the command name and command line (paired)
+                            If list_sw = -1 Then
+                                o_command.Items.Add(data_array(0))          ' List the command name
+                                o_command_list.Items.Add(data_array(0) & "~" & data_array(1))          ' List the command name and command line (paired)
                             End If
                         End If
                     End If
@@ -849,23 +849,23 @@ Public Class frm_Main
     ''' previous text stays.
     ''' </summary>
     Private Sub get_command_line()
-        Dim start_of_file As String
-        Dim cl_on As String
+        Dim exe_path As String
+        Dim brightness_argument As String
 
-        start_of_file = ""
+        exe_path = ""
         If o_command.Text <> "" Then
             For i = 0 To o_command.Items.Count - 1
                 If o_command.Items(i) <> "" Then
                     If o_command.Items(i).ToString.ToUpper = o_command.Text.ToUpper Then
-                        start_of_file = Chr(34) & Process.GetCurrentProcess().MainModule.FileName.ToLower & Chr(34)
+                        exe_path = Chr(34) & Process.GetCurrentProcess().MainModule.FileName.ToLower & Chr(34)
                         If o_brightness.Text <> "" Then
                             ' -b is added only when a brightness is chosen, and the brightness box
                             ' is enabled only for EP10.
-                            cl_on = " " & Chr(34) & "-b=" + o_brightness.Text + Chr(34)
+                            brightness_argument = " " & Chr(34) & "-b=" + o_brightness.Text + Chr(34)
                         Else
-                            cl_on = ""
+                            brightness_argument = ""
                         End If
-                        o_command_line.Text = start_of_file & " " & Chr(34) & "-m=" + o_mfg_model.Text + Chr(34) & " " & Chr(34) & "-d=" + o_device_name.Text + Chr(34) & " " & Chr(34) & "-c=" + o_command.Text + Chr(34) & cl_on & " " & Chr(34) & "-v" + Chr(34)
+                        o_command_line.Text = exe_path & " " & Chr(34) & "-m=" + o_mfg_model.Text + Chr(34) & " " & Chr(34) & "-d=" + o_device_name.Text + Chr(34) & " " & Chr(34) & "-c=" + o_command.Text + Chr(34) & brightness_argument & " " & Chr(34) & "-v" + Chr(34)
                     End If
                 End If
             Next
@@ -877,7 +877,7 @@ Public Class frm_Main
     ''' built.
     ''' </summary>
     Private Sub b_copy_command_Click(sender As Object, e As EventArgs) Handles b_copy_command.Click
-        Dim cfg_comment As MsgBoxResult
+        Dim response As MsgBoxResult
 
         If o_command_line.Text <> "" Then
             If LICENSE_EXPIRATION_DATE <> "" Then                                       ' Check for a valid license expiration date
@@ -900,7 +900,7 @@ Public Class frm_Main
                 MsgBox("License key invalid.", MsgBoxStyle.Information, "Status")
             End If
         Else
-            cfg_comment = MsgBox("No command has been selected.", MsgBoxStyle.Information, "Status")
+            response = MsgBox("No command has been selected.", MsgBoxStyle.Information, "Status")
         End If
 
 
@@ -945,9 +945,9 @@ Public Class frm_Main
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub b_get_current_status_Click(sender As Object, e As EventArgs) Handles b_get_status.Click
-        Dim commands(9) As String, array1(9) As String
-        Dim value_operand As String, value_name As String, value_commands As String
+    Private Sub b_get_status_Click(sender As Object, e As EventArgs) Handles b_get_status.Click
+        Dim statuses(9) As String, data_array(9) As String
+        Dim value_operand As String, value_commands As String, value_statuses As String
         Dim status_code As Integer, status_message As Integer, temp_macaddress As Integer, device_off_time As Integer
         Dim current_token As String
 
@@ -969,14 +969,14 @@ Public Class frm_Main
                 ' Status uses a freshly fetched token rather than o_access_token. Any exception
                 ' shows "Unknown".
                 o_device_status.Text = tplink_get_device_status(o_mfg_model.Text, o_kasa_id.Text, o_kasa_password.Text, o_device_identification.Text, o_uuid.Text, current_token, status_code, device_off_time, temp_macaddress, status_message)
-                get_operand_and_commands(o_mfg_make.Text, o_mfg_model.Text, "Error", value_operand, value_name, value_commands)
-                commands = value_commands.Split("~")
-                For i = 0 To commands.Length - 1
-                    array1 = commands(i).Split("|")
+                get_operand_and_commands(o_mfg_make.Text, o_mfg_model.Text, "Error", value_operand, value_commands, value_statuses)
+                statuses = value_statuses.Split("~")
+                For i = 0 To statuses.Length - 1
+                    data_array = statuses(i).Split("|")
                     ' An exact match replaces the raw status with the entry's name. Later entries
                     ' are compared against the replaced text.
-                    If array1(1) = o_device_status.Text Then
-                        o_device_status.Text = array1(0)
+                    If data_array(1) = o_device_status.Text Then
+                        o_device_status.Text = data_array(0)
                     End If
                 Next i
             Catch ex As Exception
@@ -990,10 +990,10 @@ Public Class frm_Main
 
     Private Sub b_test_command_Click(sender As Object, e As EventArgs) Handles b_test_command.Click
         Dim command_line As String
-        Dim commands(9) As String, array1(2) As String
-        Dim value_operand As String, value_name As String, value_commands As String
+        Dim statuses(9) As String, data_array(2) As String
+        Dim value_operand As String, value_commands As String, value_statuses As String
         Dim status_code As Integer, status_message As Integer, temp_macaddress As Integer, device_off_time As Integer
-        Dim cfg_comment As MsgBoxResult
+        Dim response As MsgBoxResult
 
         If LICENSE_EXPIRATION_DATE <> "" Then                                       ' Check for a valid license expiration date
             Dim exp_date As Date = FormatDateTime(LICENSE_EXPIRATION_DATE, DateFormat.ShortDate)
@@ -1016,26 +1016,26 @@ Public Class frm_Main
                 tplink_device_command(o_mfg_model.Text, o_access_token.Text, o_device_identification.Text, command_line, o_brightness.Text)
 
                 o_device_status.Text = tplink_get_device_status(o_mfg_model.Text, o_kasa_id.Text, o_kasa_password.Text, o_device_identification.Text, o_uuid.Text, o_access_token.Text, status_code, device_off_time, temp_macaddress, status_message)
-                get_operand_and_commands(o_mfg_make.Text, o_mfg_model.Text, "Error", value_operand, value_name, value_commands)
-                commands = value_commands.Split("~")
-                For i = 0 To commands.Length - 1
-                    array1 = commands(i).Split("|")
+                get_operand_and_commands(o_mfg_make.Text, o_mfg_model.Text, "Error", value_operand, value_commands, value_statuses)
+                statuses = value_statuses.Split("~")
+                For i = 0 To statuses.Length - 1
+                    data_array = statuses(i).Split("|")
                     ' Here the match ignores case and skips empty values, unlike Get Device
                     ' Status.
-                    If array1(1) <> "" And o_device_status.Text <> "" Then
-                        If array1(1).ToUpper = o_device_status.Text.ToUpper Then
-                            o_device_status.Text = array1(0)
+                    If data_array(1) <> "" And o_device_status.Text <> "" Then
+                        If data_array(1).ToUpper = o_device_status.Text.ToUpper Then
+                            o_device_status.Text = data_array(0)
                         End If
                     End If
                 Next i
 
-                cfg_comment = MsgBox("Command has been executed.", MsgBoxStyle.Information, "Status")
+                response = MsgBox("Command has been executed.", MsgBoxStyle.Information, "Status")
                 Exit Sub
             Else
-                cfg_comment = MsgBox("Device command execute error.", MsgBoxStyle.Information, "Status")
+                response = MsgBox("Device command execute error.", MsgBoxStyle.Information, "Status")
             End If
         Else
-            cfg_comment = MsgBox("License key invalid.", MsgBoxStyle.Critical, "Status")
+            response = MsgBox("License key invalid.", MsgBoxStyle.Critical, "Status")
         End If
 
     End Sub

@@ -22,15 +22,15 @@ Public Module mod_Commands
     ''' "~"-separated "name|status value" entries. All three are default_value when the file has
     ''' no such make and model.
     ''' </summary>
-    Public Sub get_operand_and_commands(ByVal make As String, ByVal model As String, ByVal default_value As String, ByRef operand As String, ByRef name As String, ByRef commands As String)
+    Public Sub get_operand_and_commands(ByVal make As String, ByVal model As String, ByVal default_value As String, ByRef operand As String, ByRef commands As String, ByRef statuses As String)
         operand = default_value
-        name = default_value
         commands = default_value
+        statuses = default_value
         For Each device As Xml.XmlElement In commands_xml.GetElementsByTagName("device")
             If device.GetAttribute("make") = make And device.GetAttribute("model") = model Then
                 operand = device.Item("operand").InnerText
-                name = join_entries(device, "command")
-                commands = join_entries(device, "status")
+                commands = join_entries(device, "command")
+                statuses = join_entries(device, "status")
                 Exit For
             End If
         Next

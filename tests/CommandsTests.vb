@@ -35,10 +35,10 @@ Public Class CommandsTests
         begin()
         NorveNix.APPLICATION_XML_FILE_PATH = AppDomain.CurrentDomain.BaseDirectory
         NorveNix.read_node_commands_xml()
-        Dim operand As String = "", names As String = "", statuses As String = ""
-        NorveNix.get_operand_and_commands("TPLink", "KL130", "Error", operand, names, statuses)
-        Assert.Equal({"Error", "Error", "Error"}, {operand, names, statuses})
-        NorveNix.get_operand_and_commands("TPLink", "EP10", "Error", operand, names, statuses)
+        Dim operand As String = "", commands As String = "", statuses As String = ""
+        NorveNix.get_operand_and_commands("TPLink", "KL130", "Error", operand, commands, statuses)
+        Assert.Equal({"Error", "Error", "Error"}, {operand, commands, statuses})
+        NorveNix.get_operand_and_commands("TPLink", "EP10", "Error", operand, commands, statuses)
         Assert.Equal("On|1~Off|0", statuses)
     End Sub
 
